@@ -1,4 +1,4 @@
-Namespace BraraNix
+Namespace HotkeyManager
 ''' <summary>
 ''' Kombination aus verschiedenen Modifiern.
 ''' Alt + Ctrl -> 1+2
