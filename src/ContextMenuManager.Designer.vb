@@ -68,7 +68,7 @@ Partial Class ContextMenuManager
         Me.mnuDelete.Image = CType(resources.GetObject("mnuDelete.Image"), System.Drawing.Image)
         Me.mnuDelete.ImageTransparentColor = System.Drawing.Color.Black
         Me.mnuDelete.Name = "mnuDelete"
-        Me.mnuDelete.ShortcutKeys = System.Windows.Forms.Keys.Delete
+        Me.mnuDelete.ShortcutKeyDisplayString = "Del"
         Me.mnuDelete.Size = New System.Drawing.Size(166, 22)
         Me.mnuDelete.Text = "پاک کردن"
         '

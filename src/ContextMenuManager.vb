@@ -330,7 +330,7 @@ Public Class ContextMenuManager
                 End If
             Next
         End If
-        SelectControl(sender)
+        If sender Is ActiveTextbox Then SelectControl(sender)
     End Sub
 
     ''' <summary>

@@ -96,23 +96,24 @@ Public Class InputBoxEx
     ''' <returns>If the OK button was clicked, it retruns the Default box's value (if any), otherwise the retrun value is null </returns>
     Public Function Show(ByVal Message As String, ByVal Title As String, ByVal DefaultText As String) As String
         ' A fresh dialog each call, so nothing from an earlier call carries over.
-        Dim fr As New InputBoxDialog
-        fr.lblQuetsion.Text = Message
-        fr.txtDefault.Text = DefaultText
-        fr.Text = Title
-        SetTheIcon(fr)
-        fr.btnOK.Text = _OKButtonText
-        fr.btnCancel.Text = _CancelButtonText
-        ' Blocks until the dialog closes. Enter maps to OK and Esc to Cancel through the form's
-        ' AcceptButton and CancelButton.
-        fr.ShowDialog()
-        ' Closing with the title bar X is not OK, so it returns Nothing. OK with an empty box
-        ' returns an empty string, so callers can tell it from a cancel.
-        If fr.DialogResult = DialogResult.OK Then
-            Return fr.txtDefault.Text
-        Else
-            Return Nothing
-        End If
+        Using fr As New InputBoxDialog
+            fr.lblQuetsion.Text = Message
+            fr.txtDefault.Text = DefaultText
+            fr.Text = Title
+            SetTheIcon(fr)
+            fr.btnOK.Text = _OKButtonText
+            fr.btnCancel.Text = _CancelButtonText
+            ' Blocks until the dialog closes. Enter maps to OK and Esc to Cancel through the form's
+            ' AcceptButton and CancelButton.
+            fr.ShowDialog()
+            ' Closing with the title bar X is not OK, so it returns Nothing. OK with an empty box
+            ' returns an empty string, so callers can tell it from a cancel.
+            If fr.DialogResult = DialogResult.OK Then
+                Return fr.txtDefault.Text
+            Else
+                Return Nothing
+            End If
+        End Using
     End Function
 
     ''' <summary>
@@ -124,9 +125,10 @@ Public Class InputBoxEx
     ''' <param name="IconType">The icon to be displayed in the left side of InputBox</param>
     ''' <returns>If the OK button was clicked, it retruns the Default box's value (if any), otherwise the retrun value is null</returns>
     Public Function Show(ByVal Message As String, ByVal Title As String, ByVal DefaultText As String, ByVal IconType As InputboxExIconType) As String
-        ' Runs on a new instance, so this instance's IconType is left unchanged. The captions and
-        ' Icon come from the new instance's defaults, not from this one.
-        Dim obj As New InputBoxEx
+        ' Runs on a new instance with this one's captions and Icon, so this instance's IconType is
+        ' left unchanged.
+        Dim obj As New InputBoxEx(_OKButtonText, _CancelButtonText)
+        obj.Icon = _Icon
         obj.IconType = IconType
         Return obj.Show(Message, Title, DefaultText)
     End Function

@@ -16,9 +16,8 @@ Public Class ShamsiDate
         _DayName = sWeekdayName(m_dNo, 10098, False)
     End Sub
     Sub New(ByVal D As Date)
-        ' Assigning the Double to Integer rounds to the nearest whole number, so a time of day
-        ' after noon gives the next day number.
-        m_dNo = (D.ToOADate + JDNno)
+        ' The time of day is dropped, so any time of a day gives that day's number.
+        m_dNo = (D.Date.ToOADate + JDNno)
         jdn_persian(m_dNo, _Year, _Month, _Day)
         _MonthName = persian_MonthName(_Month)
         _DayName = sWeekdayName(m_dNo, 10098, False)
@@ -30,7 +29,7 @@ Public Class ShamsiDate
         Me._Day = sDate.Split("/")(2)
         Me._Month = sDate.Split("/")(1)
         Me._Year = sDate.Split("/")(0)
-        m_dNo = (GetAODate())
+        m_dNo = persian_NewYearJdn(_Year) + ElpasedDays - 1
         _MonthName = persian_MonthName(_Month)
         _DayName = sWeekdayName(m_dNo, 10098, False)
     End Sub
@@ -38,7 +37,7 @@ Public Class ShamsiDate
         Me._Day = Day
         Me._Month = Month
         Me._Year = Year
-        m_dNo = (GetAODate())
+        m_dNo = persian_NewYearJdn(_Year) + ElpasedDays - 1
         jdn_persian(m_dNo, 0, 0, 0)
 
         _MonthName = persian_MonthName(_Month)
@@ -83,12 +82,12 @@ Public Class ShamsiDate
         Return Str
     End Function
     ''' <summary>
-    ''' For example, 1402/3/5 gives 1402*365 + 2 + 62 + 5 = 511799. The 186 is the six 31-day months
-    ''' before month 7.
+    ''' For example, 1402/3/5 gives 1402*365 + 350 + 62 + 5 = 512147, with a leap day for every four
+    ''' years. The 186 is the six 31-day months before month 7.
     ''' </summary>
     Public Function GetAODate() As Double
         Dim R As Long = _Year * 365
-        R += _Year Mod 4
+        R += _Year \ 4
         If _Month > 7 Then
             R += ((_Month - 7) * 30) + 186
         Else
@@ -98,14 +97,14 @@ Public Class ShamsiDate
         Return R
     End Function
     Public Shared Function FromDate(ByVal D As Date) As ShamsiDate
-        Dim m_dNo As Integer = (D.ToOADate + JDNno)
+        Dim m_dNo As Integer = (D.Date.ToOADate + JDNno)
         Dim Year, Month, Day As Integer
         jdn_persian(m_dNo, Year, Month, Day)
         Return New ShamsiDate(Year, Month, Day)
     End Function
     ''' <summary>
-    ''' Adds field by field, carrying extra days in 31-day steps and extra months in 12-month steps.
-    ''' For example, 1402/10/25 plus 0/3/10 gives 1403/2/4.
+    ''' Adds field by field, carrying extra months in 12-month steps, then extra days month by month,
+    ''' each month with its own length. For example, 1402/10/25 plus 0/3/10 gives 1403/2/4.
     ''' </summary>
     Public Shared Function AddDates(ByVal D1 As ShamsiDate, ByVal D2 As ShamsiDate) As ShamsiDate
         Dim Y, M, D As Integer
@@ -113,14 +112,15 @@ Public Class ShamsiDate
         M = D1.Month + D2.Month
         D = D1.Day + D2.Day
 
-        If D > 31 Then
-            M += (D \ 31)
-            D = D Mod 31
-        End If
         If M > 12 Then
-            Y += (M \ 12)
-            M = M Mod 12
+            Y += ((M - 1) \ 12)
+            M = ((M - 1) Mod 12) + 1
         End If
+        Do While D > New ShamsiDate(Y, M, 1).MonthDaysCount
+            D -= New ShamsiDate(Y, M, 1).MonthDaysCount
+            M = (M Mod 12) + 1
+            If M = 1 Then Y += 1
+        Loop
         ' Months 7 to 11 have no day 31, so that day becomes day 1 of the next month.
         If M > 6 And M <> 12 And D = 31 Then
             M += 1
@@ -132,7 +132,7 @@ Public Class ShamsiDate
             D = 1
         End If
         ' In a non-leap year, day 30 or 31 of month 12 rolls over into month 1 of the next year.
-        If M = 12 And D >= 30 And Y Mod 4 <> 0 Then
+        If M = 12 AndAlso D >= 30 AndAlso Not New ShamsiDate(Y, M, 1).IsLeap Then
             Y += 1
             M = 1
             D = D Mod 29
@@ -193,7 +193,7 @@ Public Class ShamsiDate
 
     Public ReadOnly Property IsLeap() As Boolean
         Get
-            Return (_Year Mod 4 = 0)
+            Return New Globalization.PersianCalendar().IsLeapYear(_Year)
         End Get
     End Property
     Public ReadOnly Property MonthDaysCount() As Integer

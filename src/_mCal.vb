@@ -5,9 +5,9 @@ Friend Module _mCal
     Private ReadOnly WeekdayNames() As String = {"شنبه", "یکشنبه", "دوشنبه", "سه‌شنبه", "چهارشنبه", "پنجشنبه", "جمعه"}
 
     ''' <summary>
-    ''' Fills Year, Month and Day with the Persian solar date of the Julian day number dayNo. The
-    ''' parts constructor hands in GetAODate's count, which lies before the calendar's first day, and
-    ''' reads nothing back: such a number leaves the three as they are.
+    ''' Fills Year, Month and Day with the Persian solar date of the Julian day number dayNo. A span,
+    ''' as handed to ShamsiDate.AddDates, has year 0 and a number before the calendar's first day:
+    ''' such a number leaves the three as they are.
     ''' </summary>
     Friend Sub jdn_persian(ByVal dayNo As Integer, ByRef Year As Integer, ByRef Month As Integer, ByRef Day As Integer)
         Dim cal As New System.Globalization.PersianCalendar
@@ -17,6 +17,15 @@ Friend Module _mCal
         Month = cal.GetMonth(D)
         Day = cal.GetDayOfMonth(D)
     End Sub
+
+    ''' <summary>
+    ''' Gives the Julian day number of the first day of Year. Year 0, as in a span, is outside the
+    ''' calendar and gives 0.
+    ''' </summary>
+    Friend Function persian_NewYearJdn(ByVal Year As Integer) As Integer
+        If Year < 1 Then Return 0
+        Return New System.Globalization.PersianCalendar().ToDateTime(Year, 1, 1, 0, 0, 0, 0).ToOADate + 2415019
+    End Function
 
     ''' <summary>
     ''' Month 0, as in a span handed to ShamsiDate.AddDates, has no name and gives Nothing.

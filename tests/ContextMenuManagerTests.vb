@@ -65,6 +65,16 @@ Public Class ContextMenuManagerTests
         items(7).PerformClick()
         Assert.Equal(5, txt.SelectionLength)
         Assert.Equal("other", other.Text)
+        ' The Delete key stays the box's own, whatever state the menu was left in.
+        FocusOn(txt, 0, 5)
+        txt.Select(0, 0)
+        Dim del As Message = Message.Create(txt.Handle, &H100, New IntPtr(Keys.Delete), IntPtr.Zero)
+        Assert.False(txt.PreProcessMessage(del))
+        Assert.Equal("hello", txt.Text)
+        ' Text set from code leaves the focus where it is.
+        other.Text = "changed"
+        Application.DoEvents()
+        Assert.True(txt.Focused)
     End Sub
 
     <Fact>

@@ -56,5 +56,9 @@ Public Class InputBoxExTests
         Answer(Function() box.Show("?", "", "", InputBoxEx.InputboxExIconType.None), Sub(d) d.btnOK.PerformClick())
         Assert.False(IconShown)
         Assert.Equal(InputBoxEx.InputboxExIconType.Custom, box.IconType)
+        box.OKButtonText = "&Yes"
+        Answer(Function() box.Show("?", "", "", InputBoxEx.InputboxExIconType.Custom), Sub(d) d.btnOK.PerformClick())
+        Assert.Same(box.Icon, ShownImage)
+        Assert.Equal("&Yes", Shown(3))
     End Sub
 End Class
