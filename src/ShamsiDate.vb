@@ -1,6 +1,6 @@
 Imports BraraNix._mCal
 Public Class ShamsiDate
-    Private Const JDNno As Integer = 2415019
+    Friend Const JDNno As Integer = 2415019
     Private _Day, _Month, _Year As Integer
     Private _MonthName As String
     Private _DayName As String

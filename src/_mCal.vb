@@ -1,5 +1,5 @@
 ''' <summary>
-''' Calendar helpers for ShamsiDate. Day numbers are Julian day numbers (OADate + 2415019).
+''' Calendar helpers for ShamsiDate. Day numbers are Julian day numbers (OADate + ShamsiDate.JDNno).
 ''' </summary>
 Friend Module _mCal
     Private ReadOnly WeekdayNames() As String = {"شنبه", "یکشنبه", "دوشنبه", "سه‌شنبه", "چهارشنبه", "پنجشنبه", "جمعه"}
@@ -11,8 +11,8 @@ Friend Module _mCal
     ''' </summary>
     Friend Sub jdn_persian(ByVal dayNo As Integer, ByRef Year As Integer, ByRef Month As Integer, ByRef Day As Integer)
         Dim cal As New System.Globalization.PersianCalendar
-        If dayNo - 2415019 < cal.MinSupportedDateTime.ToOADate Then Exit Sub
-        Dim D As Date = Date.FromOADate(dayNo - 2415019)
+        If dayNo - ShamsiDate.JDNno < cal.MinSupportedDateTime.ToOADate Then Exit Sub
+        Dim D As Date = Date.FromOADate(dayNo - ShamsiDate.JDNno)
         Year = cal.GetYear(D)
         Month = cal.GetMonth(D)
         Day = cal.GetDayOfMonth(D)
@@ -24,7 +24,7 @@ Friend Module _mCal
     ''' </summary>
     Friend Function persian_NewYearJdn(ByVal Year As Integer) As Integer
         If Year < 1 Then Return 0
-        Return New System.Globalization.PersianCalendar().ToDateTime(Year, 1, 1, 0, 0, 0, 0).ToOADate + 2415019
+        Return New System.Globalization.PersianCalendar().ToDateTime(Year, 1, 1, 0, 0, 0, 0).ToOADate + ShamsiDate.JDNno
     End Function
 
     ''' <summary>
