@@ -65,8 +65,8 @@ Public Class ContextMenuManager
             AddHandler c.TextChanged, AddressOf Control_TextChanged
             AddHandler c.GotFocus, AddressOf Control_GotFocus
             AddHandler c.LostFocus, AddressOf Control_LostFocus
-            AddHandler c.MouseDown, AddressOf Control_MuseDown
-            AddHandler c.MouseUp, AddressOf Control_MuseUp
+            AddHandler c.MouseDown, AddressOf Control_MouseDown
+            AddHandler c.MouseUp, AddressOf Control_MouseUp
 
         End If
     End Sub
@@ -232,7 +232,7 @@ Public Class ContextMenuManager
         End If
     End Sub
 
-    Private Sub SelectCombpbox(ByVal sender As Object)
+    Private Sub SelectCombobox(ByVal sender As Object)
 
         mnuCopy.Enabled = sender.SelectionLength <> 0
         mnuSelectAll.Enabled = sender.Text.Length <> 0 And sender.SelectionLength <> sender.Text.Length
@@ -279,7 +279,7 @@ Public Class ContextMenuManager
 
     Private Sub SelectControl(ByVal sender As Object)
         If TypeOf sender Is ComboBox Then
-            SelectCombpbox(sender)
+            SelectCombobox(sender)
         Else
             SelectTextBox(sender)
         End If
@@ -305,11 +305,11 @@ Public Class ContextMenuManager
         ActiveTextbox = Nothing
     End Sub
 
-    Private Sub Control_MuseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Control_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         SelectControl(sender)
     End Sub
 
-    Private Sub Control_MuseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Control_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         ' Only a right click refreshes the state here, before the context menu opens. MouseUp
         ' refreshes after any click because the selection may have changed.
         If e.Button = System.Windows.Forms.MouseButtons.Right Then SelectControl(sender)
