@@ -19,7 +19,7 @@ Partial Class InputBoxDialog
     'Do not modify using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.lblQuetsion = New System.Windows.Forms.Label
+        Me.lblQuestion = New System.Windows.Forms.Label
         Me.btnOK = New System.Windows.Forms.Button
         Me.btnCancel = New System.Windows.Forms.Button
         Me.txtDefault = New System.Windows.Forms.TextBox
@@ -35,14 +35,14 @@ Partial Class InputBoxDialog
         Me.pnlIcon.SuspendLayout()
         Me.SuspendLayout()
         '
-        'lblQuetsion
+        'lblQuestion
         '
-        Me.lblQuetsion.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.lblQuestion.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or (System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right)), System.Windows.Forms.AnchorStyles)
-        Me.lblQuetsion.Location = New System.Drawing.Point(13, 9)
-        Me.lblQuetsion.Name = "lblQuetsion"
-        Me.lblQuetsion.Size = New System.Drawing.Size(231, 75)
-        Me.lblQuetsion.TabIndex = 0
+        Me.lblQuestion.Location = New System.Drawing.Point(13, 9)
+        Me.lblQuestion.Name = "lblQuestion"
+        Me.lblQuestion.Size = New System.Drawing.Size(231, 75)
+        Me.lblQuestion.TabIndex = 0
         '
         'btnOK
         '
@@ -94,7 +94,7 @@ Partial Class InputBoxDialog
         '
         'Panel1
         '
-        Me.Panel1.Controls.Add(Me.lblQuetsion)
+        Me.Panel1.Controls.Add(Me.lblQuestion)
         Me.Panel1.Controls.Add(Me.txtDefault)
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel1.Location = New System.Drawing.Point(86, 0)
@@ -161,7 +161,7 @@ Partial Class InputBoxDialog
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents lblQuetsion As System.Windows.Forms.Label
+    Friend WithEvents lblQuestion As System.Windows.Forms.Label
     Friend WithEvents btnOK As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
     Friend WithEvents txtDefault As System.Windows.Forms.TextBox

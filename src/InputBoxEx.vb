@@ -97,7 +97,7 @@ Public Class InputBoxEx
     Public Function Show(ByVal Message As String, ByVal Title As String, ByVal DefaultText As String) As String
         ' A fresh dialog each call, so nothing from an earlier call carries over.
         Using fr As New InputBoxDialog
-            fr.lblQuetsion.Text = Message
+            fr.lblQuestion.Text = Message
             fr.txtDefault.Text = DefaultText
             fr.Text = Title
             SetTheIcon(fr)

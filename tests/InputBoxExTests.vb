@@ -10,7 +10,7 @@ Public Class InputBoxExTests
                                Dim dlg As InputBoxDialog = Application.OpenForms.OfType(Of InputBoxDialog).FirstOrDefault()
                                If dlg Is Nothing Then Return
                                t.Stop()
-                               Shown = {dlg.Text, dlg.lblQuetsion.Text, dlg.txtDefault.Text, dlg.btnOK.Text, dlg.btnCancel.Text}
+                               Shown = {dlg.Text, dlg.lblQuestion.Text, dlg.txtDefault.Text, dlg.btnOK.Text, dlg.btnCancel.Text}
                                IconShown = dlg.pnlIcon.Visible
                                ShownImage = dlg.picIcon.Image
                                act(dlg)
