@@ -97,9 +97,9 @@ Public Class ShamsiDate
         Return R
     End Function
     Public Shared Function FromDate(ByVal D As Date) As ShamsiDate
-        Dim m_dNo As Integer = (D.Date.ToOADate + JDNno)
+        Dim dNo As Integer = (D.Date.ToOADate + JDNno)
         Dim Year, Month, Day As Integer
-        jdn_persian(m_dNo, Year, Month, Day)
+        jdn_persian(dNo, Year, Month, Day)
         Return New ShamsiDate(Year, Month, Day)
     End Function
     ''' <summary>
