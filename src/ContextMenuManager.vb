@@ -50,7 +50,7 @@ Public Class ContextMenuManager
                 If CType(c, System.Windows.Forms.ComboBox).DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList Then Exit Sub
                 UndoListCount = UndoListCount + 1
                 ReDim Preserve UndoList(UndoListCount)
-                UndoList(UndoListCount).C = CType(c, System.Windows.Forms.ComboBox)
+                UndoList(UndoListCount).C = c
                 UndoList(UndoListCount).CanUndo = False
                 UndoList(UndoListCount).UndoText = Nothing
                 ' The text at registration is the starting point. The first change makes it the
